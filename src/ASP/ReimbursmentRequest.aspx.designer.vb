@@ -18,7 +18,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
 
     '''<summary>
     '''UpdateProgress1 control.
@@ -27,7 +26,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdateProgress1 As Global.System.Web.UI.UpdateProgress
 
     '''<summary>
     '''vvv control.
@@ -36,7 +34,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents vvv As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''divLbl_pId control.
@@ -45,7 +42,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_pId As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_PatientName control.
@@ -54,7 +50,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_PatientName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Billno control.
@@ -63,7 +58,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_Billno As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Billdate control.
@@ -72,7 +66,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_Billdate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_DoctorName control.
@@ -81,7 +74,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_DoctorName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Customer control.
@@ -90,7 +82,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_Customer As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_ReqDate control.
@@ -99,7 +90,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_ReqDate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_admitteddate control.
@@ -108,7 +98,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_admitteddate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''txt_reimbursmentno control.
@@ -117,7 +106,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_reimbursmentno As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''txtRecvDate control.
@@ -126,7 +114,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtRecvDate As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txtExtndDate control.
@@ -135,7 +122,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtExtndDate As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''chk_payment control.
@@ -144,7 +130,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents chk_payment As Global.System.Web.UI.WebControls.CheckBox
 
     '''<summary>
     '''txtpayment control.
@@ -153,7 +138,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtpayment As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''grdlist control.
@@ -162,7 +146,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents grdlist As Global.System.Web.UI.WebControls.GridView
 
     '''<summary>
     '''txtRemarks control.
@@ -171,7 +154,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtRemarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_chkremarks control.
@@ -180,7 +162,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_chkremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_ackremarks control.
@@ -189,7 +170,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_ackremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_Returnremarks control.
@@ -198,7 +178,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_Returnremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''divDetails control.
@@ -207,7 +186,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divDetails As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''vvv0 control.
@@ -216,7 +194,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents vvv0 As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''hdnPreReqNo control.
@@ -225,7 +202,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnPreReqNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''divGrid control.
@@ -234,7 +210,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divGrid As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''DivNocontent control.
@@ -243,7 +218,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents DivNocontent As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''hdnInsSlNo control.
@@ -252,7 +226,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnInsSlNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''divViewVisitDates control.
@@ -261,7 +234,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divViewVisitDates As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''UpdatePanel2 control.
@@ -270,7 +242,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdatePanel2 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''divLoadMessage control.
@@ -279,7 +250,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLoadMessage As Global.System.Web.UI.UpdateProgress
 
     '''<summary>
     '''UpdatePanel1 control.
@@ -288,7 +258,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''VisitListHolder control.
@@ -297,7 +266,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents VisitListHolder As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''MsgButton control.
@@ -306,7 +274,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents MsgButton As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''btSave control.
@@ -315,7 +282,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents btSave As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''btnPrint control.
@@ -324,7 +290,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents btnPrint As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''hdprint control.
@@ -333,7 +298,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdprint As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''hdn_banner control.
@@ -342,7 +306,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdn_banner As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_value control.
@@ -351,7 +314,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdn_value As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_mail control.
@@ -360,7 +322,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdn_mail As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdndecimal control.
@@ -369,7 +330,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdndecimal As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_serialno control.
@@ -378,7 +338,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdn_serialno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnPrint control.
@@ -387,7 +346,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnPrint As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnfdte control.
@@ -396,7 +354,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnfdte As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdntdte control.
@@ -405,7 +362,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdntdte As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnptno control.
@@ -414,7 +370,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnptno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''bltype control.
@@ -423,7 +378,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents bltype As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''UpdatePanel3 control.
@@ -432,7 +386,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdatePanel3 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''DailyVisitEntry control.
@@ -441,7 +394,6 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents DailyVisitEntry As Global.System.Web.UI.HtmlControls.HtmlForm
 
     Private Shared __initialized As Boolean
 

@@ -122,11 +122,11 @@ Partial Public Class Insurance_ReimbursmentRequest
             strTdte = Request("Tdte").ToString
             hdntdte.Value = strTdte
             If Not _genfn.ConvertToDate(strFdte, _fdte, "dd/MM/yyyy") Then
-                RunScript("Error in From Date", True)
+                ShowMessage("Error in From Date")
                 Exit Sub
             End If
             If Not _genfn.ConvertToDate(strTdte, _tdte, "dd/MM/yyyy") Then
-                RunScript("Error in To Date", True)
+                ShowMessage("Error in To Date")
                 Exit Sub
             End If
             Dim i As Integer
@@ -498,11 +498,11 @@ Partial Public Class Insurance_ReimbursmentRequest
             strFdte = Request("Fdte").ToString
             strTdte = Request("Tdte").ToString
             If Not _genfn.ConvertToDate(strFdte, _fdte, "dd/MM/yyyy") Then
-                RunScript("Error in From Date", True)
+                ShowMessage("Error in From Date")
                 Exit Function
             End If
             If Not _genfn.ConvertToDate(strTdte, _tdte, "dd/MM/yyyy") Then
-                RunScript("Error in To Date", True)
+                ShowMessage("Error in To Date")
                 Exit Function
             End If
             Dim docdett As New DataTable

@@ -10,20 +10,8 @@ Public Class StageTests
         TestSite.FreshDatabase()
     End Sub
 
-    ''' <summary>Opens the bill at that stage and presses Save with the boxes of that column ticked in the given rows.</summary>
-    Private Function Save(formType As String, column As String, rows() As Integer, ParamArray changes() As String) As Browser
-        Dim browser As Browser = Browser.SignedIn()
-        browser.Open(Browser.PageUrl(formType))
-        browser.Press("btSave", changes.Concat(rows.SelectMany(Function(row) {Browser.BoxName(column, row), "on"})).ToArray)
-        Return browser
-    End Function
-
     Private Function Receive() As Browser
-        Return Save("REQR", "chk_received", {0, 1, 2}, "txtRecvDate", _today, "txtExtndDate", _due, "txtRemarks", "three documents in")
-    End Function
-
-    Private Function Ticked(browser As Browser, column As String) As IEnumerable(Of Integer)
-        Return Enumerable.Range(0, 4).Where(Function(row) browser.Input(Browser.Box(column, row)).Contains("checked=""checked"""))
+        Return Browser.Save("REQR", "chk_received", {0, 1, 2}, "txtRecvDate", _today, "txtExtndDate", _due, "txtRemarks", "three documents in")
     End Function
 
     <Fact>
@@ -31,7 +19,7 @@ Public Class StageTests
         Assert.Contains("UserMsgBox1('Do you want to print ?','Print Confirmation')", Receive().Page)
         Dim process As Browser = Browser.SignedIn()
         process.Open(Browser.PageUrl("REQ"))
-        Assert.Equal({0, 1, 2}, Ticked(process, "chk_received"))
+        Assert.Equal({0, 1, 2}, Browser.Ticked(process, "chk_received"))
         Assert.Equal({"000001", _today, _due}, {process.Value("txt_reimbursmentno"), process.Value("txtRecvDate"), process.Value("txtExtndDate")})
         Assert.Equal("three documents in", process.Text("txtRemarks"))
     End Sub
@@ -39,35 +27,35 @@ Public Class StageTests
     <Fact>
     Public Sub ReceivingChecksItsDatesAndDocuments()
         Dim yesterday As String = Date.Today.AddDays(-1).ToString("dd/MM/yyyy")
-        Assert.Contains("Please select received date.", Save("REQR", "chk_received", {0}, "txtExtndDate", _due).Page)
-        Assert.Contains("Due date cannot be less than current date.", Save("REQR", "chk_received", {0}, "txtRecvDate", _today, "txtExtndDate", yesterday).Page)
-        Assert.Contains("Received date cannot be greater than current date.", Save("REQR", "chk_received", {0}, "txtRecvDate", _due, "txtExtndDate", _due).Page)
-        Assert.Contains("Select any status against the document.", Save("REQR", "chk_received", {}, "txtRecvDate", _today, "txtExtndDate", _due).Page)
+        Assert.Contains("Please select received date.", Browser.Save("REQR", "chk_received", {0}, "txtExtndDate", _due).Page)
+        Assert.Contains("Due date cannot be less than current date.", Browser.Save("REQR", "chk_received", {0}, "txtRecvDate", _today, "txtExtndDate", yesterday).Page)
+        Assert.Contains("Received date cannot be greater than current date.", Browser.Save("REQR", "chk_received", {0}, "txtRecvDate", _due, "txtExtndDate", _due).Page)
+        Assert.Contains("Select any status against the document.", Browser.Save("REQR", "chk_received", {}, "txtRecvDate", _today, "txtExtndDate", _due).Page)
         Assert.Equal("0", New Cylaza.Mediware.CAS.Core.InsuranceBLL().GetReimbursmentNo())
     End Sub
     <Fact>
     Public Sub ProcessesAcknowledgesAndReturns()
         Receive()
-        Assert.Contains("UserMsgBox1(", Save("REQ", "chk_checked", {0, 1}, "txt_chkremarks", "two checked").Page)
+        Assert.Contains("UserMsgBox1(", Browser.Save("REQ", "chk_checked", {0, 1}, "txt_chkremarks", "two checked").Page)
 
         Dim acknowledge As Browser = Browser.SignedIn()
         acknowledge.Open(Browser.PageUrl("CHK"))
         Assert.Equal("Acknowledge", acknowledge.Value("btSave"))
-        Assert.Equal({0, 1}, Ticked(acknowledge, "chk_checked"))
+        Assert.Equal({0, 1}, Browser.Ticked(acknowledge, "chk_checked"))
         Assert.Equal("two checked", acknowledge.Text("txt_chkremarks"))
         acknowledge.Press("btSave", "txt_ackremarks", "two acknowledged")
         Assert.Contains("ShowSuccess();", acknowledge.Page)
         Assert.Equal({"D001", "D002"}, Cylaza.Mediware.CAS.Core.Database.Table("SELECT itemcode FROM reimbursmentdetl WHERE ack = 'Y'").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
 
-        Dim giveBack As Browser = Save("ACK", "chk_returned", {0}, "txt_Returnremarks", "paid", "chk_payment", "on", "txtpayment", "1250.50")
+        Dim giveBack As Browser = Browser.Save("ACK", "chk_returned", {0}, "txt_Returnremarks", "paid", "chk_payment", "on", "txtpayment", "1250.50")
         Assert.Contains("ShowSuccess();", giveBack.Page)
         Dim payment As DataRow = Cylaza.Mediware.CAS.Core.Database.Table("SELECT rei_status, rei_payment, rei_payedamt FROM reimbursment").Rows(0)
         Assert.Equal({"Y", "Y", "1250.5"}, {payment(0).ToString, payment(1).ToString, payment(2).ToString})
 
         Dim lookBack As Browser = Browser.SignedIn()
         lookBack.Open(Browser.PageUrl("RET"))
-        Assert.Equal({0}, Ticked(lookBack, "chk_returned"))
-        Assert.Equal({0, 1, 2}, Ticked(lookBack, "chk_received"))
+        Assert.Equal({0}, Browser.Ticked(lookBack, "chk_returned"))
+        Assert.Equal({0, 1, 2}, Browser.Ticked(lookBack, "chk_received"))
         Assert.Equal("paid", lookBack.Text("txt_Returnremarks"))
     End Sub
 
@@ -88,7 +76,7 @@ Public Class StageTests
         Assert.Contains("ShowSuccess();", acknowledge.Page)
         Dim giveBack As Browser = Browser.SignedIn()
         giveBack.Open(Browser.PageUrl("ACK", "2001", "OPC"))
-        Assert.Equal({0, 1}, Ticked(giveBack, "chk_received"))
+        Assert.Equal({0, 1}, Browser.Ticked(giveBack, "chk_received"))
     End Sub
 
     <Fact>
@@ -105,9 +93,9 @@ Public Class StageTests
     <Fact>
     Public Sub AStageOfAnotherStatusShowsNoTicksAndDoesNotSave()
         Receive()
-        Dim giveBack As Browser = Save("ACK", "chk_returned", {0}, "txtRecvDate", _today, "txtExtndDate", _due)
+        Dim giveBack As Browser = Browser.Save("ACK", "chk_returned", {0}, "txtRecvDate", _today, "txtExtndDate", _due)
         Assert.Contains("ShowError('Error','Failed to Save.');", giveBack.Page)
-        Assert.Empty(Ticked(giveBack, "chk_received"))
+        Assert.Empty(Browser.Ticked(giveBack, "chk_received"))
         Assert.Equal("R", Cylaza.Mediware.CAS.Core.Database.Table("SELECT rei_status FROM reimbursment").Rows(0)(0))
     End Sub
 End Class

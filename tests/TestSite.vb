@@ -133,4 +133,16 @@ Public Class Browser
     Public Shared Function BoxName(column As String, row As Integer) As String
         Return String.Format("grdlist$ctl{0:00}${1}", row + 2, column)
     End Function
+    ''' <summary>Signs in, opens the bill at that stage and presses Save with the boxes of that column ticked in the given rows.</summary>
+    Public Shared Function Save(formType As String, column As String, rows() As Integer, ParamArray changes() As String) As Browser
+        Dim browser As Browser = SignedIn()
+        browser.Open(PageUrl(formType))
+        browser.Press("btSave", changes.Concat(rows.SelectMany(Function(row) {BoxName(column, row), "on"})).ToArray)
+        Return browser
+    End Function
+
+    ''' <summary>The rows whose box of that column is ticked.</summary>
+    Public Shared Function Ticked(browser As Browser, column As String) As IEnumerable(Of Integer)
+        Return Enumerable.Range(0, 4).Where(Function(row) browser.Input(Box(column, row)).Contains("checked=""checked"""))
+    End Function
 End Class

@@ -78,6 +78,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' </summary>
         Public Function InsertReimbursmentDetl(head As ReimbursmentDto, det As ReimbursmentdetlDto, mode As String) As Boolean
             Dim saved As Integer
+            Dim documentStatement As String
             Using cn As SqliteConnection = Open(), tx As SqliteTransaction = cn.BeginTransaction()
                 If mode = "REQ" Then
                     saved = Execute(cn, "INSERT OR IGNORE INTO reimbursment (rei_no, rei_moduleslno, rei_billtype, rei_ptno, mhcode, rei_date, rei_recvdate," &
@@ -85,11 +86,7 @@ Namespace Cylaza.Mediware.CAS.Core
                         "@no", head.rei_no, "@slno", head.rei_moduleslno, "@type", head.rei_billtype, "@ptno", head.rei_ptno, "@mhcode", head.mhcode,
                         "@date", DateText(head.rei_Date), "@recvdate", DateText(head.rei_Recvdate), "@uscode", head.rei_Recvuscode,
                         "@duedate", DateText(head.rei_duedate), "@status", head.rei_status, "@remarks", head.rei_remarks)
-                    If saved > 0 Then
-                        For Each code As String In det.itemcode
-                            Execute(cn, "INSERT INTO reimbursmentdetl (rei_no, itemcode, recv) VALUES (@no, @code, 'Y')", "@no", head.rei_no, "@code", code)
-                        Next
-                    End If
+                    documentStatement = "INSERT INTO reimbursmentdetl (rei_no, itemcode, recv) VALUES (@no, @code, 'Y')"
                 Else
                     Dim columns, uscode, flag As String, stageDate As Date
                     Select Case mode
@@ -108,11 +105,12 @@ Namespace Cylaza.Mediware.CAS.Core
                     saved = Execute(cn, "UPDATE reimbursment SET rei_status = @status, " & columns & " WHERE rei_no = @no",
                         "@status", head.rei_status, "@date", DateText(stageDate), "@uscode", uscode, "@remarks", head.rei_remarks,
                         "@payment", head.rei_payment, "@amount", head.rei_payedamt, "@no", head.rei_no)
-                    If saved > 0 Then
-                        For Each code As String In det.itemcode
-                            Execute(cn, "UPDATE reimbursmentdetl SET " & flag & " = 'Y' WHERE rei_no = @no AND itemcode = @code", "@no", head.rei_no, "@code", code)
-                        Next
-                    End If
+                    documentStatement = "UPDATE reimbursmentdetl SET " & flag & " = 'Y' WHERE rei_no = @no AND itemcode = @code"
+                End If
+                If saved > 0 Then
+                    For Each code As String In det.itemcode
+                        Execute(cn, documentStatement, "@no", head.rei_no, "@code", code)
+                    Next
                 End If
                 If saved > 0 AndAlso mode = "ACK" Then
                     det.rei_recvd.Clear()

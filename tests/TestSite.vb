@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.IO
 Imports System.Net
 Imports System.Net.Http
@@ -20,7 +19,7 @@ Public Class TestSite
 
     ''' <summary>Deletes the database, so that the next call makes it anew from schema.sql.</summary>
     Public Shared Sub FreshDatabase()
-        File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("Database")))
+        File.Delete(Cylaza.Mediware.CAS.Core.Database.FilePath())
     End Sub
 
     Public Shared Function FreePort() As Integer

@@ -9,8 +9,13 @@ Namespace Cylaza.Mediware.CAS.Core
     ''' </summary>
     Friend Module Database
 
+        ''' <summary>The database's file: the setting "Database", relative to the application's folder.</summary>
+        Function FilePath() As String
+            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("Database"))
+        End Function
+
         Function Open() As SqliteConnection
-            Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("Database"))
+            Dim file As String = FilePath()
             Dim isNew As Boolean = Not IO.File.Exists(file)
             Dim cn As New SqliteConnection("Data Source=" & file)
             cn.Open()

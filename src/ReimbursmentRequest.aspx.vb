@@ -142,8 +142,8 @@ Partial Public Class Insurance_ReimbursmentRequest
 
             If Not dsdata Is Nothing Then
                 If dsdata.Rows.Count > 0 Then
-                    divLbl_PatientName.InnerText = dsdata.Rows(0).Item("SAC_ALIAS")
-                    If (dsdata.Rows(0).Item("SAC_ALIAS").ToString.Trim().Last() = ".") Then
+                    divLbl_PatientName.InnerText = dsdata.Rows(0).Item("SAC_ALIAS").ToString
+                    If (dsdata.Rows(0).Item("SAC_ALIAS").ToString.Trim() = "" OrElse dsdata.Rows(0).Item("SAC_ALIAS").ToString.Trim().Last() = ".") Then
                         divLbl_PatientName.InnerText = divLbl_PatientName.InnerText & " " & (dsdata.Rows(0).Item("ptc_ptname"))
                     Else
                         divLbl_PatientName.InnerText = divLbl_PatientName.InnerText & ". " & (dsdata.Rows(0).Item("ptc_ptname"))
@@ -153,7 +153,7 @@ Partial Public Class Insurance_ReimbursmentRequest
                     divLbl_DoctorName.InnerText = IIf(IsDBNull(dsdata.Rows(0).Item("doc_name")), "", dsdata.Rows(0).Item("doc_name"))
                     divLbl_pId.InnerText = IIf(IsDBNull(dsdata.Rows(0).Item("pt_no")), "", dsdata.Rows(0).Item("pt_no")) & " /" & IIf(Billtype = "IPC", "IP", "OP")
 
-                    If Not IsNothing(dsdata.Rows(0).Item("Billdate")) Then
+                    If Not IsDBNull(dsdata.Rows(0).Item("Billdate")) Then
                         Dim billdate As DateTime
                         billdate = CType(dsdata.Rows(0).Item("Billdate"), DateTime)
                         divLbl_Billdate.InnerText = IIf(IsDBNull(dsdata.Rows(0).Item("Billdate")), "", Format(billdate, "dd/MM/yyyy"))
@@ -598,7 +598,7 @@ Partial Public Class Insurance_ReimbursmentRequest
                 html = html.Replace("[ReImbrsmtAmt]", docdett.Rows(0).Item("credit"))
                 html = html.Replace("[UsName]", Session("UserName"))
                 html = html.Replace(" [Patient Name]", docdett.Rows(0).Item("ptc_ptname"))
-                If docdett.Rows(0).Item("RID_DUEDATE") IsNot Nothing Then
+                If Not IsDBNull(docdett.Rows(0).Item("RID_DUEDATE")) Then
                     html = html.Replace("[DueDate]", docdett.Rows(0).Item("RID_DUEDATE"))
                 Else
                     Dim dte As Date = Date.Today.Date
@@ -626,6 +626,7 @@ Partial Public Class Insurance_ReimbursmentRequest
                         If IsDBNull(docdet.Rows(0).Item("EMAIL")) = True Or docdet.Rows(0).Item("EMAIL").ToString = "" Then
                             _genfn.RunScript(Me, "Confirm();", False)
                             RunScript("$('#div_userMsg').hide();", False)
+                            Exit Function
                         End If
                         msg.To.Add(docdet.Rows(0).Item("EMAIL").ToString)
 
@@ -646,11 +647,13 @@ Partial Public Class Insurance_ReimbursmentRequest
                         End If
                         client.Port = x.smtpport
                         client.Send(msg)
+                        client.Dispose()
 
                     End If
                 End If
 
             Next
+            msg.Dispose()
             If j <> 0 Then
                 RunScript("ShowError('Warning','Mail sending paramater is not set.')", False)
             Else

@@ -20,6 +20,9 @@ Public Class PageTests
             Assert.Contains("disabled", browser.Input(Browser.Box("chk_checked", row)))
         Next
         Assert.Empty(browser.Input(Browser.Box("chk_received", 4)))
+        Cylaza.Mediware.CAS.Core.Database.Table("UPDATE patient SET sac_alias = NULL WHERE pt_no = 'PT26000001'")
+        browser.Open(Browser.PageUrl("REQR"))
+        Assert.Equal("John Mathew", browser.Text("divLbl_PatientName"))
     End Sub
 
     <Fact>

@@ -698,9 +698,7 @@ Public Class insurance_reimbursmentrequest_aspx
     End Function
 
     Public Sub __DataBinding__control18(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim dataItemContainer As IDataItemContainer
         Dim target As Label = CType(sender, Label)
-        dataItemContainer = CType(CObj(target.BindingContainer), IDataItemContainer)
         target.Text = System.Convert.ToString(Me.Eval("INSCL_ITEMCODE"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -1191,7 +1189,7 @@ Public Class insurance_reimbursmentrequest_aspx
         __ctrl.CssClass = "NewButton"
         __ctrl.AccessKey = "S"
         __ctrl.Text = "Save[Alt+S]"
-        __ctrl.TabIndex = CShort(10)
+        __ctrl.TabIndex = 10
         CType(__ctrl, IAttributeAccessor).SetAttribute("Style", "padding: 5px; height: 30px; width: 100px; top: 0px; left: 2px;")
         Return __ctrl
     End Function

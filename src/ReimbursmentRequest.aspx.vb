@@ -21,57 +21,6 @@ Partial Public Class Insurance_ReimbursmentRequest
     Inherits System.Web.UI.Page
     Implements System.Web.SessionState.IRequiresSessionState
 
-#Region "Controls"
-    Protected WithEvents ScriptManager1 As ScriptManager
-    Protected WithEvents UpdateProgress1 As UpdateProgress
-    Protected WithEvents vvv As Button
-    Protected WithEvents divLbl_pId As HtmlGenericControl
-    Protected WithEvents divLbl_PatientName As HtmlGenericControl
-    Protected WithEvents divLbl_Billno As HtmlGenericControl
-    Protected WithEvents divLbl_Billdate As HtmlGenericControl
-    Protected WithEvents divLbl_DoctorName As HtmlGenericControl
-    Protected WithEvents divLbl_Customer As HtmlGenericControl
-    Protected WithEvents divLbl_ReqDate As HtmlGenericControl
-    Protected WithEvents divLbl_admitteddate As HtmlGenericControl
-    Protected WithEvents txt_reimbursmentno As HtmlInputText
-    Protected WithEvents txtRecvDate As TextBox
-    Protected WithEvents txtExtndDate As TextBox
-    Protected WithEvents chk_payment As CheckBox
-    Protected WithEvents txtpayment As TextBox
-    Protected WithEvents grdlist As GridView
-    Protected WithEvents txtRemarks As TextBox
-    Protected WithEvents txt_chkremarks As TextBox
-    Protected WithEvents txt_ackremarks As TextBox
-    Protected WithEvents txt_Returnremarks As TextBox
-    Protected WithEvents divDetails As HtmlGenericControl
-    Protected WithEvents vvv0 As Button
-    Protected WithEvents hdnPreReqNo As HtmlInputHidden
-    Protected WithEvents divGrid As HtmlGenericControl
-    Protected WithEvents DivNocontent As HtmlGenericControl
-    Protected WithEvents hdnInsSlNo As HtmlInputHidden
-    Protected WithEvents divViewVisitDates As HtmlGenericControl
-    Protected WithEvents UpdatePanel2 As UpdatePanel
-    Protected WithEvents divLoadMessage As UpdateProgress
-    Protected WithEvents UpdatePanel1 As UpdatePanel
-    Protected WithEvents VisitListHolder As HtmlGenericControl
-    Protected WithEvents MsgButton As Button
-    Protected WithEvents btSave As Button
-    Protected WithEvents btnPrint As Button
-    Protected WithEvents hdprint As HtmlGenericControl
-    Protected WithEvents hdn_banner As HtmlInputHidden
-    Protected WithEvents hdn_value As HtmlInputHidden
-    Protected WithEvents hdn_mail As HtmlInputHidden
-    Protected WithEvents hdndecimal As HtmlInputHidden
-    Protected WithEvents hdn_serialno As HtmlInputHidden
-    Protected WithEvents hdnPrint As HtmlInputHidden
-    Protected WithEvents hdnfdte As HtmlInputHidden
-    Protected WithEvents hdntdte As HtmlInputHidden
-    Protected WithEvents hdnptno As HtmlInputHidden
-    Protected WithEvents bltype As HtmlInputHidden
-    Protected WithEvents UpdatePanel3 As UpdatePanel
-    Protected WithEvents DailyVisitEntry As HtmlForm
-#End Region
-
 #Region "Declarations"
     Dim Billslno As String
     Dim Billtype As String

@@ -6,10 +6,7 @@ Imports System.Web.UI
 Imports System.Web.UI.HtmlControls
 Imports System.Web.UI.WebControls
 
-Namespace ASP
-<System.Runtime.CompilerServices.CompilerGlobalScope()>
-Public Class insurance_reimbursmentrequest_aspx
-    Inherits Global.Insurance_ReimbursmentRequest
+Partial Public Class Insurance_ReimbursmentRequest
 
     '''<summary>
     '''ScriptManager1 control.
@@ -18,6 +15,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
 
     '''<summary>
     '''UpdateProgress1 control.
@@ -26,6 +24,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents UpdateProgress1 As Global.System.Web.UI.UpdateProgress
 
     '''<summary>
     '''vvv control.
@@ -34,6 +33,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents vvv As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''divLbl_pId control.
@@ -42,6 +42,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_pId As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_PatientName control.
@@ -50,6 +51,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_PatientName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Billno control.
@@ -58,6 +60,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_Billno As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Billdate control.
@@ -66,6 +69,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_Billdate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_DoctorName control.
@@ -74,6 +78,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_DoctorName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Customer control.
@@ -82,6 +87,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_Customer As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_ReqDate control.
@@ -90,6 +96,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_ReqDate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_admitteddate control.
@@ -98,6 +105,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLbl_admitteddate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''txt_reimbursmentno control.
@@ -106,6 +114,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txt_reimbursmentno As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''txtRecvDate control.
@@ -114,6 +123,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txtRecvDate As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txtExtndDate control.
@@ -122,6 +132,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txtExtndDate As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''chk_payment control.
@@ -130,6 +141,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents chk_payment As Global.System.Web.UI.WebControls.CheckBox
 
     '''<summary>
     '''txtpayment control.
@@ -138,6 +150,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txtpayment As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''grdlist control.
@@ -146,6 +159,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents grdlist As Global.System.Web.UI.WebControls.GridView
 
     '''<summary>
     '''txtRemarks control.
@@ -154,6 +168,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txtRemarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_chkremarks control.
@@ -162,6 +177,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txt_chkremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_ackremarks control.
@@ -170,6 +186,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txt_ackremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''txt_Returnremarks control.
@@ -178,6 +195,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents txt_Returnremarks As Global.System.Web.UI.WebControls.TextBox
 
     '''<summary>
     '''divDetails control.
@@ -186,6 +204,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divDetails As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''vvv0 control.
@@ -194,6 +213,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents vvv0 As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''hdnPreReqNo control.
@@ -202,6 +222,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdnPreReqNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''divGrid control.
@@ -210,6 +231,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divGrid As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''DivNocontent control.
@@ -218,6 +240,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents DivNocontent As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''hdnInsSlNo control.
@@ -226,6 +249,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdnInsSlNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''divViewVisitDates control.
@@ -234,6 +258,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divViewVisitDates As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''UpdatePanel2 control.
@@ -242,6 +267,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents UpdatePanel2 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''divLoadMessage control.
@@ -250,6 +276,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents divLoadMessage As Global.System.Web.UI.UpdateProgress
 
     '''<summary>
     '''UpdatePanel1 control.
@@ -258,6 +285,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''VisitListHolder control.
@@ -266,6 +294,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents VisitListHolder As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''MsgButton control.
@@ -274,6 +303,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents MsgButton As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''btSave control.
@@ -282,6 +312,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents btSave As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''btnPrint control.
@@ -290,6 +321,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents btnPrint As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''hdprint control.
@@ -298,6 +330,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdprint As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''hdn_banner control.
@@ -306,6 +339,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdn_banner As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_value control.
@@ -314,6 +348,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdn_value As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_mail control.
@@ -322,6 +357,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdn_mail As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdndecimal control.
@@ -330,6 +366,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdndecimal As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdn_serialno control.
@@ -338,6 +375,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdn_serialno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnPrint control.
@@ -346,6 +384,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdnPrint As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnfdte control.
@@ -354,6 +393,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdnfdte As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdntdte control.
@@ -362,6 +402,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdntdte As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnptno control.
@@ -370,6 +411,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents hdnptno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''bltype control.
@@ -378,6 +420,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents bltype As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''UpdatePanel3 control.
@@ -386,6 +429,7 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents UpdatePanel3 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''DailyVisitEntry control.
@@ -394,6 +438,14 @@ Public Class insurance_reimbursmentrequest_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
+    Protected WithEvents DailyVisitEntry As Global.System.Web.UI.HtmlControls.HtmlForm
+
+End Class
+
+Namespace ASP
+<System.Runtime.CompilerServices.CompilerGlobalScope()>
+Public Class insurance_reimbursmentrequest_aspx
+    Inherits Global.Insurance_ReimbursmentRequest
 
     Private Shared __initialized As Boolean
 
